@@ -17,7 +17,7 @@ Public Class AmmoC
     End Sub
     Private Sub Update()
         ' The cell is tested both before and after the move, so the cell entered this frame is
-        ' checked at once.
+        ' checked at once; a shell stopped by the first test does not strike again.
         Mesto()
         Select Case vN
             Case 1
@@ -33,7 +33,7 @@ Public Class AmmoC
                 M.X -= v * fps
                 If M.X < -5 Then vN = 0
         End Select
-        Mesto()
+        If vN > 0 Then Mesto()
     End Sub
     Private Sub Mesto()
         ' Cells are 60 px, so X 125 gives cell 2. Division truncates toward zero, so X from -59 to

@@ -11,6 +11,7 @@ Module DopFunctionTowns
         P(x + 4, y, 5) = 100
         'теперь сам верт(  С ТЕНЬЮ  )
         Air.T = t
+        Air.Mesto.X = (x + 4) * 60 + 30 : Air.Mesto.Y = y * 60 + 30 : Air.Xm = x + 4 : Air.Ym = y : Air.Vid = 1
     End Sub
 
 

@@ -228,11 +228,10 @@ Module LogicGame
                 spriteBatch.DrawString(ResursGame.sFs, "esc-return", New Vector2(679, -4), Color.FromNonPremultiplied(0, 0, 0, 180))
             Case 6
             Case 7
-            Case 8
-                PoleGame.DrawPole()
             Case 9
+                PoleGame.DrawPole()
             Case 10
-            Case 11
+            Case 12
                 PoleGame.DrawPole()
                 spriteBatch.Draw(ResursGame.AllT, New Vector2(729, 408), New Rectangle(227, 0, 76, 66), Color.White)
                 Tuman(True)
@@ -242,9 +241,8 @@ Module LogicGame
                 spriteBatch.Draw(ResursGame.AllT, New Vector2(533, 233), New Rectangle(0, 186, 151, 151), Color.White)
                 spriteBatch.Draw(ResursGame.AllT, New Vector2(500, 93), New Rectangle(0, 490, 128, 128), Color.White)
                 spriteBatch.Draw(ResursGame.AllT, New Vector2(412, 209), New Rectangle(303, 203, 101, 101), Color.White)
-            Case 12
             Case 13
-            Case 14
+            Case 15
                 PoleGame.DrawPole()
                 spriteBatch.Draw(ResursGame.AllT, New Vector2(729, 408), New Rectangle(227, 0, 76, 66), Color.White)
                 Tuman(True)
@@ -259,9 +257,8 @@ Module LogicGame
                 End If
                 spriteBatch.Draw(ResursGame.AllT, New Vector2(500, 93), New Rectangle(0, 490, 128, 128), Color.White)
                 spriteBatch.Draw(ResursGame.AllT, New Vector2(412, 209), New Rectangle(303, 203, 101, 101), Color.White)
-            Case 15
             Case 16
-            Case 17
+            Case 18
                 PoleGame.DrawPole()
                 spriteBatch.Draw(ResursGame.AllT, New Vector2(729, 408), New Rectangle(227, 0, 76, 66), Color.White)
                 Tuman(True)
@@ -275,15 +272,14 @@ Module LogicGame
                 If Tank.Armor > 2 Then spriteBatch.Draw(ResursGame.AllT, New Vector2(306, 314), New Rectangle(347, 91, 95, 95), Color.White) 'право вкл
                 If Tank.Armor <= 2 Then spriteBatch.Draw(ResursGame.AllT, New Vector2(306, 314), New Rectangle(437, 91, 95, 95), Color.FromNonPremultiplied(255, 255, 255, 255)) 'право
 
-                ' This help strip appears here only for levels below 6. Scene 26 draws it
+                ' This help strip appears here only for levels below 6. Scene 27 draws it
                 ' unconditionally.
                 If LevelsGame.LT < 6 Then spriteBatch.Draw(ResursGame.HelpT, New Vector2(5, 365), New Rectangle(4, 494, 630, 118), Color.White)
                 spriteBatch.Draw(ResursGame.AllT, New Vector2(533, 233), New Rectangle(0, 630, 151, 151), Color.White)
                 spriteBatch.Draw(ResursGame.AllT, New Vector2(500, 93), New Rectangle(0, 490, 128, 128), Color.White)
                 spriteBatch.Draw(ResursGame.AllT, New Vector2(412, 209), New Rectangle(303, 203, 101, 101), Color.White)
-            Case 18
             Case 19
-            Case 20
+            Case 21
                 PoleGame.DrawPole()
                 Tuman(False)
                 spriteBatch.Draw(ResursGame.HelpT, New Vector2(50, 75), New Rectangle(0, 0, 159, 168), Color.White)
@@ -293,14 +289,12 @@ Module LogicGame
                 spriteBatch.Draw(ResursGame.HelpT, New Vector2(118, 12), New Rectangle(0, 403, 480, 40), Color.White)
                 spriteBatch.DrawString(ResursGame.sFs, "esc-return", New Vector2(603, 453), Color.FromNonPremultiplied(255, 255, 255, 255))
                 spriteBatch.DrawString(ResursGame.sFs, "esc-return", New Vector2(602, 452), Color.FromNonPremultiplied(0, 0, 0, 180))
-            Case 21
-            Case 22
-                ' Scene 22 is the field with the small badge at top left, and scene 24 draws the
-                ' same badge over the win panel.
+            Case 23
+                ' Scene 23 is the field with the small badge at top left, and scenes 25 and 27
+                ' draw the same badge over their panels.
                 PoleGame.DrawPole()
                 spriteBatch.Draw(ResursGame.HelpT, New Vector2(9, 9), New Rectangle(559, 254, 83, 18), Color.White)
-            Case 23
-            Case 24
+            Case 25
                 PoleGame.DrawPole()
 
                 spriteBatch.Draw(ResursGame.AllT, New Vector2(729, 408), New Rectangle(227, 0, 76, 66), Color.White)
@@ -312,8 +306,7 @@ Module LogicGame
                 spriteBatch.Draw(ResursGame.AllT, New Vector2(500, 93), New Rectangle(0, 490, 128, 128), Color.White)
                 spriteBatch.Draw(ResursGame.AllT, New Vector2(412, 209), New Rectangle(303, 203, 101, 101), Color.White)
                 spriteBatch.Draw(ResursGame.HelpT, New Vector2(9, 9), New Rectangle(559, 254, 83, 18), Color.White)
-            Case 25
-            Case 26
+            Case 27
                 PoleGame.DrawPole()
 
                 spriteBatch.Draw(ResursGame.AllT, New Vector2(729, 408), New Rectangle(227, 0, 76, 66), Color.White)

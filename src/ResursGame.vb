@@ -3,7 +3,7 @@ Imports Microsoft.Xna.Framework.Graphics
 Imports Microsoft.Xna.Framework.Audio
 Imports System.Diagnostics
 Module ResursGame
-    Public FilR As New IniFile(My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData & "\date.ini")
+    Public FilR As New IniFile(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), "date.ini"))
     Public PoleT, PanelT, AllT, MenuT, WinT, HelpT As Texture2D
     Public EndS, ArmorS, ShotS, ShotmS, BonusS, ToplivoS, BahS, upS, planeS, mostS, clickS, TankS As SoundEffect
     Public MotorT As SoundEffectInstance
@@ -33,7 +33,7 @@ Module ResursGame
     Public Sub OpenMarcet()
         ' Any failure to open the browser is swallowed so the game keeps running.
         Try
-            Process.Start("http://market.example/games")
+            Process.Start(New ProcessStartInfo("http://market.example/games") With {.UseShellExecute = True})
         Catch ex As Exception
 
         End Try
