@@ -38,11 +38,6 @@ Module PoleGame
         If Not StopGame Then
             aT = Math.Max(aT - 0.1F * fps, 0)
             NoAmmo = Math.Max(NoAmmo - 0.1F * fps, 0)
-            For y = 0 To 7
-                For x = 0 To 11
-                    If Ptemp(x, y) > 0 Then Ptemp(x, y) -= 0.01F * fps
-                Next
-            Next
         End If
 
         ' The season of the level: autumn yellows the forest, winter cools the ground.
@@ -79,6 +74,7 @@ Module PoleGame
                 k = P(x, y, 5)
                 If k > 100 And k < 125 Then
                     Vrag = True
+                    If Not StopGame And Ptemp(x, y) > 0 Then Ptemp(x, y) -= 0.01F * fps
                     ' A shell of damage 0 is the tank's own, so a gun's damage is its tens digit + 1.
                     Pricel(x, y, k Mod 10, (k - 100) \ 10 + 1)
                 End If
