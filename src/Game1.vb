@@ -96,6 +96,14 @@ Public Class Game1
     Protected Overrides Sub Update(ByVal gameTime As GameTime)
         ' Milliseconds since the previous frame, before any speed scaling.
         fps = gameTime.ElapsedGameTime.TotalMilliseconds 'ЗАмер шага
+        'Расчет таймера
+        If TimeT > 0 Then
+            ' The double-tap timer runs every frame, pressed or not: TimeT 18 runs out after
+            ' 180 ms, about 11 frames at 16 ms.
+            TimeT -= 0.1F * fps
+        Else
+            TimeT = 0
+        End If
         'Координаты мыши
         t1.X = Mouse.GetState.X
         t1.Y = Mouse.GetState.Y
@@ -141,14 +149,6 @@ Public Class Game1
                         End If
                     Case 5
                     Case 9
-                        'Расчет таймера
-                        If TimeT > 0 Then
-                            ' The timer is time based: TimeT 18 runs out after 180 ms, about
-                            ' 11 frames at 16 ms.
-                            TimeT -= 0.1F * fps
-                        Else
-                            TimeT = 0
-                        End If
                         'Расчет координат
                         Dim T, Y As Integer
                         ' The field uses 60 px cells, 12 columns by 8 rows, giving 720 by 480.
@@ -269,12 +269,6 @@ Public Class Game1
                     Case 22
 
                     Case 23
-                        'Расчет таймера
-                        If TimeT > 0 Then
-                            TimeT -= 0.1F * fps
-                        Else
-                            TimeT = 0
-                        End If
                         'Пробка
                         If LT < 0 And Dn = False And Mouse.GetState.LeftButton = ButtonState.Pressed And StopGame = False Then
                             aT = 210 '60*10/scrX

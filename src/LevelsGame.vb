@@ -318,7 +318,7 @@ Module LevelsGame
                 P(8, 1, 3) = 17
                 P(5, 7, 3) = 15
                 P(10, 2, 5) = 104
-                Tank.StParametrs(0, 2, 0, 78, 2)
+                Tank.StParametrs(0, 2, 3, 78, 2)
                 P(9, 0, 3) = 9999
             Case 18
                 Towns.Sity9()

@@ -939,7 +939,7 @@ Public Class TankC
                     B(D, 4) = Rnd.NextDouble / 36
                     B(D, 5) = Rnd.NextDouble / 54
 
-                    If Rnd.Next(1) = 0 Then B(D, 5) *= -1
+                    If Rnd.Next(2) = 0 Then B(D, 5) *= -1
                     B(D, 4) *= -1
                 End If
             End If

@@ -69,6 +69,34 @@ Public Class GameFixture
         Zapomnit()
     End Sub
 
+    <Runtime.InteropServices.DllImport("libX11.so.6")>
+    Private Shared Function XOpenDisplay(ByVal name As IntPtr) As IntPtr
+    End Function
+    <Runtime.InteropServices.DllImport("libX11.so.6")>
+    Private Shared Function XSync(ByVal display As IntPtr, ByVal discard As Boolean) As Integer
+    End Function
+    <Runtime.InteropServices.DllImport("libXtst.so.6")>
+    Private Shared Function XTestFakeButtonEvent(ByVal display As IntPtr, ByVal button As UInteger, ByVal press As Boolean, ByVal delay As ULong) As Integer
+    End Function
+    <Runtime.InteropServices.DllImport("libSDL2-2.0.so.0")>
+    Private Shared Sub SDL_PumpEvents()
+    End Sub
+    Private Shared ReadOnly Display As IntPtr = XOpenDisplay(IntPtr.Zero)
+
+    ''' <summary>
+    ''' Presses or releases the left button of the display's real mouse and waits until the game's
+    ''' window sees it, so that Game1.Update reads it as it reads a player's click.
+    ''' </summary>
+    Public Shared Sub LeftButton(ByVal down As Boolean)
+        XTestFakeButtonEvent(Display, 1, down, 0)
+        XSync(Display, False)
+        For i = 1 To 200
+            SDL_PumpEvents()
+            If (Microsoft.Xna.Framework.Input.Mouse.GetState().LeftButton = Microsoft.Xna.Framework.Input.ButtonState.Pressed) = down Then Exit Sub
+            Threading.Thread.Sleep(1)
+        Next
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         OnGame(Sub() Game.Dispose())
         Work.CompleteAdding()

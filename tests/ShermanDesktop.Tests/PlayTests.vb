@@ -48,6 +48,40 @@ Public Class PlayTests
                  End Sub)
     End Sub
 
+    ''' <summary>
+    ''' A tap on the field: one frame of the game with the button down, one with it up.
+    ''' </summary>
+    Private Sub Tap()
+        GameFixture.LeftButton(True)
+        F.Game.RunOneFrame()
+        GameFixture.LeftButton(False)
+        F.Game.RunOneFrame()
+    End Sub
+
+    <Fact>
+    Sub ADoubleTapChangesTheSpeedOfARunAndTwoTapsFarApartDoNot()
+        F.OnGame(Sub()
+                     For Each map In {1, -1}
+                         ' A level in scene 9, then training map -1 in scene 23.
+                         If map > 0 Then OpenField() Else LT = map : Levels() : Scene = 23
+                         GameFixture.StartRun()
+                         TimeT = 0
+                         Microsoft.Xna.Framework.Input.Mouse.SetPosition(130, 250)
+                         F.Game.RunOneFrame()
+                         Tap()
+                         Tap()
+                         Assert.Equal(1.5F, SpeedT)
+                         Tap()
+                         Dim waited = Diagnostics.Stopwatch.StartNew()
+                         While waited.ElapsedMilliseconds < 400
+                             F.Game.RunOneFrame()
+                         End While
+                         Tap()
+                         Assert.Equal(1.5F, SpeedT)
+                     Next
+                 End Sub)
+    End Sub
+
     <Fact>
     Sub ALiveGunWithholdsTheSecondStar()
         F.OnGame(Sub()
