@@ -58,7 +58,7 @@ Module Enemy
     Private Sub Vistrel(ByVal x As Integer, ByVal y As Integer, ByVal n As Integer, ByVal m As Integer)
 
 
-        For a As Integer = 0 To 8
+        For a As Integer = 0 To AmmoS
             If Am(a).vN = 0 Then
 
                 Am(a).vN = n

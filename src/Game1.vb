@@ -68,7 +68,7 @@ Public Class Game1
         'Загрузка шрифтов
         sFs = Content.Load(Of SpriteFont)("SF1")
         'Обьявление бомб
-        For i = 0 To 8
+        For i = 0 To AmmoS
             Am(i) = New AmmoC
             Am(i).vN = 0
             Bah(i) = New BahC

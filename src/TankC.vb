@@ -855,7 +855,7 @@ Public Class TankC
     Private Sub Vistrel()
         P(tX, tY, 4) = 0
         If Ammo > 0 Then
-            For A As Integer = 0 To 8
+            For A As Integer = 0 To AmmoS
                 If Am(A).vN = 0 Then
                     Am(A).vN = (Dn)
                     Am(A).vT = 0
