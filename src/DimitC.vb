@@ -32,11 +32,11 @@ Public Class DimitC
 
             If B(x, 0) > 0 Then
                 If B(x, 3) > 0 Then
-                    ot = CInt(B(x, 3))
+                    ot = B(x, 3)
                 Else
                     ot = 0
                 End If
-                dimm = CInt(B(x, 6))
+                dimm = B(x, 6)
                 spriteBatch.Draw(PoleT, New Vector2(B(x, 1), B(x, 2)), New Rectangle(200, 700, 8, 8), Color.FromNonPremultiplied(dimm, dimm, dimm, ot))
 
                 B(x, 1) += B(x, 4) * fps

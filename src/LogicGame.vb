@@ -387,9 +387,8 @@ Module LogicGame
     ''' </summary>
     Function Radian(ByVal gradus As Single) As Single
         If gradus >= 360 Then gradus = gradus - 360
-        ' The factor is computed in Double and narrowed to Single on assignment.
-        Dim rad As Single = (Math.PI / 180) * gradus
-        Return rad
+        ' The factor is computed in Double and narrowed to Single on return.
+        Return (Math.PI / 180) * gradus
     End Function
 
     ''' <summary>

@@ -857,7 +857,7 @@ Public Class TankC
         If Ammo > 0 Then
             For A As Integer = 0 To AmmoS
                 If Am(A).vN = 0 Then
-                    Am(A).vN = (Dn)
+                    Am(A).vN = Dn
                     Am(A).vT = 0
                     Am(A).M.X = M.X - 3
                     Am(A).M.Y = M.Y - 3
