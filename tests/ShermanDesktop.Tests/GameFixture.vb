@@ -61,12 +61,16 @@ Public Class GameFixture
     End Function
 
     ''' <summary>
-    ''' What a click on the start button does.
+    ''' Clicks the start button through the game's own frames: one frame with the button up, so the
+    ''' game takes the next press as a new one, then the press, which PoleGame.DrawPole answers.
+    ''' Both frames come before the start, so nothing moves in them.
     ''' </summary>
-    Public Shared Sub StartRun()
-        StartGame = True
-        StopGame = False
-        Zapomnit()
+    Public Sub StartRun()
+        Microsoft.Xna.Framework.Input.Mouse.SetPosition(760, 440)
+        Game.RunOneFrame()
+        LeftButton(True)
+        Game.RunOneFrame()
+        LeftButton(False)
     End Sub
 
     <Runtime.InteropServices.DllImport("libX11.so.6")>

@@ -11,6 +11,8 @@ Public Class PlaneTests
     <Fact>
     Sub ThePlaneTakesOffAndBombsTheTanksColumn()
         F.OnGame(Sub()
+                     StartGame = False
+                     StopGame = True
                      GamesNew()
                      Scene = 9
                      SpeedT = 1
@@ -21,7 +23,7 @@ Public Class PlaneTests
                      GameFixture.FramesUntil(Function() False, 20)
                      Assert.Equal(1, Air.Vid)
                      Assert.Equal(100, P(5, 1, 5))
-                     GameFixture.StartRun()
+                     F.StartRun()
                      Assert.True(GameFixture.FramesUntil(Function() Air.Vid > 1, 100))
                      Assert.Equal(3, Air.Vid)
                      Assert.Equal(0, P(5, 1, 5))
@@ -37,7 +39,7 @@ Public Class PlaneTests
                      Levels()
                      Scene = 23
                      Assert.Equal(1, Air.Vid)
-                     GameFixture.StartRun()
+                     F.StartRun()
                      Assert.True(GameFixture.FramesUntil(Function() Air.Vid <> 1, 1000))
                      Assert.Equal(2, Air.Vid)
                      Assert.Equal(200, P(5, 1, 5))

@@ -9,9 +9,12 @@ Public Class PlayTests
     End Sub
 
     ''' <summary>
-    ''' An empty grass field with the tank at (0, 3) heading right, in scene 9 before the start.
+    ''' An empty grass field with the tank at (0, 3) heading right, in scene 9 before the start
+    ''' (play stopped and not started, as Levels leaves it).
     ''' </summary>
     Private Shared Sub OpenField(Optional ByVal fuel As Single = 78)
+        StartGame = False
+        StopGame = True
         GamesNew()
         Scene = 9
         SpeedT = 1
@@ -36,7 +39,7 @@ Public Class PlayTests
                      Scene = 9
                      ' Level 2 turns the tank into row 2; the player's up block at (9, 2) leads it to the goal.
                      P(9, 2, 4) = 1
-                     GameFixture.StartRun()
+                     F.StartRun()
                      Assert.True(GameFixture.FramesUntil(Function() Scene <> 9, 3000))
                      Assert.Equal(18, Scene)
                      Assert.Equal(2, L(0, 0))
@@ -64,7 +67,7 @@ Public Class PlayTests
                      For Each map In {1, -1}
                          ' A level in scene 9, then training map -1 in scene 23.
                          If map > 0 Then OpenField() Else LT = map : Levels() : Scene = 23
-                         GameFixture.StartRun()
+                         F.StartRun()
                          TimeT = 0
                          Microsoft.Xna.Framework.Input.Mouse.SetPosition(130, 250)
                          F.Game.RunOneFrame()
@@ -91,7 +94,7 @@ Public Class PlayTests
                      L(1, 0) = 0
                      ' A gun in the corner, facing up, never in the tank's line.
                      P(0, 0, 5) = 101
-                     GameFixture.StartRun()
+                     F.StartRun()
                      Assert.True(GameFixture.FramesUntil(Function() Scene <> 9, 3000))
                      Assert.Equal(18, Scene)
                      Assert.True(Vrag)
@@ -106,7 +109,7 @@ Public Class PlayTests
                      OpenField()
                      P(6, 3, 5) = 114
                      P(3, 3, 3) = 52
-                     GameFixture.StartRun()
+                     F.StartRun()
                      GameFixture.FramesUntil(Function() False, 200)
                      Assert.Equal(3, Tank.Armor)
                      Assert.All(Am, Sub(a) Assert.Equal(0, a.vN))
@@ -114,7 +117,7 @@ Public Class PlayTests
                      OpenField()
                      ' Tens digit 1: each hit takes two armour.
                      P(6, 3, 5) = 114
-                     GameFixture.StartRun()
+                     F.StartRun()
                      Assert.True(GameFixture.FramesUntil(Function() Tank.Armor < 3, 100))
                      Assert.Equal(1, Tank.Armor)
                      Assert.True(Ptemp(6, 3) > 0)
@@ -127,7 +130,7 @@ Public Class PlayTests
                      OpenField()
                      P(1, 3, 4) = 5
                      P(5, 3, 5) = 101
-                     GameFixture.StartRun()
+                     F.StartRun()
                      Assert.True(GameFixture.FramesUntil(Function() P(5, 3, 5) >= 200, 300))
                      Assert.Equal(201, P(5, 3, 5))
                      Assert.Equal(2, Tank.Ammo)
@@ -142,7 +145,7 @@ Public Class PlayTests
         F.OnGame(Sub()
                      OpenField()
                      P(2, 3, 3) = 12
-                     GameFixture.StartRun()
+                     F.StartRun()
                      Assert.True(GameFixture.FramesUntil(Function() Tank.Armor < 1, 200))
                      ' The ending waits for the mine's explosion to finish.
                      Assert.Equal(9, Scene)
@@ -151,7 +154,7 @@ Public Class PlayTests
                      Assert.Equal(0, Tank.Armor)
 
                      OpenField(0.5)
-                     GameFixture.StartRun()
+                     F.StartRun()
                      Assert.True(GameFixture.FramesUntil(Function() Scene <> 9, 100))
                      Assert.Equal(15, Scene)
                      Assert.Equal(0, Tank.Fuel)
